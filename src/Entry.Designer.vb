@@ -185,6 +185,7 @@ Partial Class Entry
         Me.grdMileage.BackgroundColor = System.Drawing.Color.FromArgb(CType(128, Byte), CType(128, Byte), CType(128, Byte))
         Me.grdMileage.Location = New System.Drawing.Point(8, 8)
         Me.grdMileage.Name = "grdMileage"
+        Me.grdMileage.ReadOnly = True
         Me.grdMileage.Size = New System.Drawing.Size(160, 168)
         Me.grdMileage.TabIndex = 2
         Me.grdMileage.TableStyles.Add(Me.Mileage)

@@ -51,7 +51,7 @@ Public Class Entry
         If SigmaCard = False Then
             StoragePath = "\Storage Card"
             If Not System.IO.Directory.Exists("\Storage Card\My Documents") Then
-                System.IO.Directory.CreateDirectory("Storage Card\My Documents")
+                System.IO.Directory.CreateDirectory("\Storage Card\My Documents")
             End If
         End If
 
@@ -205,6 +205,8 @@ Public Class Entry
         ' The grid shows the view sorted by BegDate. Every row index used with CurrentCell is an
         ' index into this view, not into tMileage.Rows.
         tMileage.DefaultView.Sort = "BegDate"
+        ' Rows are added only by New and Import, never by the grid itself.
+        tMileage.DefaultView.AllowNew = False
         grdMileage.DataSource = tMileage.DefaultView
     End Sub
 
@@ -534,6 +536,21 @@ Public Class Entry
         End If
 
     End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+        ' The desktop grid keeps Enter for itself; as on the phone, Enter and the number keys on the
+        ' grid go to grdMileage_KeyDown.
+        If grdMileage.ContainsFocus Then
+            ' An empty desktop grid fails on the arrow keys, so it takes no keys at all.
+            If tMileage.DefaultView.Count = 0 Then Return True
+            Select Case keyData
+                Case Keys.Enter, Keys.D1, Keys.D2, Keys.D3, Keys.D4, Keys.D6
+                    Call grdMileage_KeyDown(grdMileage, New KeyEventArgs(keyData))
+                    Return True
+            End Select
+        End If
+        Return MyBase.ProcessCmdKey(msg, keyData)
+    End Function
 
     Private Sub grdMileage_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdMileage.GotFocus
 

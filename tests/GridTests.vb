@@ -1,0 +1,51 @@
+Public Class GridTests
+    Inherits ProgramTest
+
+    Private Function StartOnEndMile() As Entry
+        WriteLog("2026-11-01,2026-11-01,12000,12100,Office,Business",
+                 "2026-11-02,2026-11-02,12380,12400,Client,Business",
+                 "2026-11-03,2026-11-03,12400,12410,Client,Business")
+        Dim form As Entry = Start()
+        form.grdMileage.Focus()
+        form.grdMileage.CurrentCell = New DataGridCell(1, 3)
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub EnterOnEndMileEditsThroughTheNumberBox()
+        Dim form As Entry = StartOnEndMile()
+        Press(form.grdMileage, Keys.Enter)
+        Assert.True(form.txtTemp.Visible)
+        Assert.Equal("12400", form.txtTemp.Text)
+
+        form.txtTemp.Text = "12450"
+        Press(form.txtTemp, Keys.Enter)
+
+        Assert.Equal(70, form.grdMileage.Item(1, 8))
+        Assert.Equal("SmartMileage (70)", form.Text)
+        Assert.True(DataChanged)
+    End Sub
+
+    <Fact>
+    Public Sub ANonNumberIsRefusedAndTheRowKept()
+        Dim form As Entry = StartOnEndMile()
+        Press(form.grdMileage, Keys.Enter)
+        form.txtTemp.Text = "abc"
+        Answer(Reply(DialogResult.OK))
+        Press(form.txtTemp, Keys.Enter)
+
+        Assert.Equal({"Entry.Mileage: Must be a number."}, Seen)
+        Assert.Equal(12400, form.grdMileage.Item(1, 3))
+        Assert.False(DataChanged)
+    End Sub
+
+    <Fact>
+    Public Sub KeysOneAndThreeMoveToTheFirstAndLastRow()
+        Dim form As Entry = StartOnEndMile()
+        Press(form.grdMileage, Keys.D1)
+        Assert.Equal(0, form.grdMileage.CurrentCell.RowNumber)
+        Press(form.grdMileage, Keys.D3)
+        Assert.Equal(2, form.grdMileage.CurrentCell.RowNumber)
+    End Sub
+
+End Class
