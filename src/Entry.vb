@@ -91,7 +91,8 @@ Public Class Entry
 
 
         If blnClose Then
-            Me.Close()
+            ' Closed once loading is over: the desktop's form can't close while it is being created.
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         Else
             ' The paths are set only when the form stays open. They must be set before
             ' ReadOptions, which may override DataFile and DataPath.

@@ -181,7 +181,7 @@ Public Class Totals
         If CInt(xMonth) + 1 > 12 Then
             xMonth = "01"
         Else
-            xMonth = Format(CStr(CInt(xMonth) + 1), "00")
+            xMonth = Format(CInt(xMonth) + 1, "00")
             xYear = CStr(CInt(xYear) - 1)
         End If
 

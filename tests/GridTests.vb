@@ -48,4 +48,19 @@ Public Class GridTests
         Assert.Equal(2, form.grdMileage.CurrentCell.RowNumber)
     End Sub
 
+    <Fact>
+    Public Sub EnterOnReasonListsEarlierValuesAndEditTakesANewOne()
+        Dim form As Entry = StartOnEndMile()
+        form.grdMileage.CurrentCell = New DataGridCell(2, 4)
+        Press(form.grdMileage, Keys.Enter)
+        Assert.Equal({"Client", "Office"}, form.cmbTemp.Items.Cast(Of String))
+        Assert.Equal("Edit", form.MenuNew.Text)
+
+        form.MenuNew.PerformClick()
+        form.txtTemp.Text = "Depot"
+        Press(form.txtTemp, Keys.Enter)
+
+        Assert.Equal("Depot", form.grdMileage.Item(2, 4))
+    End Sub
+
 End Class

@@ -22,8 +22,9 @@ Public MustInherit Class ProgramTest
     Public Sub New()
         Directory.CreateDirectory(Scratch)
         If hadDocuments Then Directory.Move(Documents, Documents & ".saved")
-        Keep("Software\CaltaRix", "SmartMileage", Date.Now.ToOADate.ToString)
-        Keep("Software\CaltaRix\SmartMileage", "RegCode", Nothing)
+        ' The program's own key names, so that Mono's registry hands both the same cached key.
+        Keep("Software\\CaltaRix", "SmartMileage", Date.Now.ToOADate.ToString)
+        Keep("Software\\CaltaRix\\SmartMileage", "RegCode", Nothing)
         Keep("ControlPanel\Owner", "Owner", Nothing)
         Environment.SetEnvironmentVariable("POCKETOUTLOOK_CALENDAR", Nothing)
         DataChanged = False : SaveOnExit = False : CalendarOption = False : Purge = False
@@ -44,7 +45,7 @@ Public MustInherit Class ProgramTest
         If Directory.Exists(Documents) Then Directory.Delete(Documents, True)
         If hadDocuments Then Directory.Move(Documents & ".saved", Documents)
         If Not hadCard Then Directory.Delete("\Storage Card", True)
-        For Each v As Object() In values
+        For Each v As Object() In Enumerable.Reverse(values)
             Dim k As RegistryKey = Registry.CurrentUser.CreateSubKey(CStr(v(0)))
             If v(2) Is Nothing Then k.DeleteValue(CStr(v(1)), False) Else k.SetValue(CStr(v(1)), v(2))
         Next
