@@ -7,9 +7,11 @@ Public Class FileTests
     Public Sub SaveCreatesTheDocumentsFolderAndTheNextStartLoadsTheLog()
         Dim form As Entry = Start()
         form.MenuNew.PerformClick()
+        Answer(Reply(DialogResult.No), Reply(DialogResult.No))
         form.MenuSave.PerformClick()
         form.Close()
 
+        Assert.Empty(Seen)
         Assert.True(IO.File.Exists(Documents & "\Mileage.xml"))
         Start()
         Assert.Equal(1, tMileage.Rows.Count)

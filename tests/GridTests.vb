@@ -63,4 +63,26 @@ Public Class GridTests
         Assert.Equal("Depot", form.grdMileage.Item(2, 4))
     End Sub
 
+    <Fact>
+    Public Sub AnExpenseIsTypedInCentsAndZeroesTheReadings()
+        Dim form As Entry = StartOnEndMile()
+        form.grdMileage.CurrentCell = New DataGridCell(1, 7)
+        Press(form.grdMileage, Keys.Enter)
+        form.txtTemp.Text = "1234"
+        Press(form.txtTemp, Keys.Enter)
+
+        Assert.Equal(12.34D, form.grdMileage.Item(1, 7))
+        Assert.Equal({0, 0, 0}, {form.grdMileage.Item(1, 2), form.grdMileage.Item(1, 3), form.grdMileage.Item(1, 8)})
+    End Sub
+
+    <Fact>
+    Public Sub AnEmptyLogTakesNoGridKeys()
+        Dim form As Entry = Start()
+        form.grdMileage.Focus()
+        Press(form.grdMileage, Keys.Right)
+        Press(form.grdMileage, Keys.Enter)
+
+        Assert.False(form.dtpTemp.Visible)
+    End Sub
+
 End Class

@@ -18,6 +18,7 @@ Public MustInherit Class ProgramTest
     Private ReadOnly hadDocuments As Boolean = Directory.Exists(Documents)
     Private ReadOnly values As New List(Of Object())
     Private ReadOnly dialogs As New List(Of Form)
+    Private ReadOnly timers As New List(Of Timer)
 
     Public Sub New()
         Directory.CreateDirectory(Scratch)
@@ -39,6 +40,7 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        timers.ForEach(Sub(timer) timer.Dispose())
         For Each form As Form In Application.OpenForms.Cast(Of Form).Concat(dialogs).ToList()
             form.Dispose()
         Next
@@ -97,6 +99,7 @@ Public MustInherit Class ProgramTest
         Dim known As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim pending As New Queue(Of Action(Of Form))(steps)
         Dim timer As New Timer With {.Interval = 50}
+        timers.Add(timer)
         AddHandler timer.Tick,
             Sub()
                 For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -115,7 +118,7 @@ Public MustInherit Class ProgramTest
                                     form.Close()
                                 End Try
                             End Sub))
-                        If pending.Count = 0 Then timer.Dispose()
+                        If pending.Count = 0 Then timer.Stop()
                     End If
                 Next
             End Sub
