@@ -10,10 +10,10 @@ Public Class FolderBrowserDialog
 
         m_path = ""
         ' The tree starts at the root of the file system, opened and chosen.
-        Dim root As TreeNode = AddNode(tvFolders.Nodes, IO.Path.GetPathRoot(IO.Directory.GetCurrentDirectory()), True)
-        Opening(root, False)
-        root.Expand()
-        tvFolders.SelectedNode = root
+        Dim top As TreeNode = AddNode(tvFolders.Nodes, Root(), True)
+        Opening(top, False)
+        top.Expand()
+        tvFolders.SelectedNode = top
 
     End Sub
 

@@ -5,6 +5,11 @@ Namespace OpenNETCF_Internal.Windows.Forms
 ''' </summary>
 Friend Module FolderTree
 
+    ' The root of the file system the program runs on: "/" here, "C:\" on Windows.
+    Friend Function Root() As String
+        Return IO.Path.GetPathRoot(IO.Directory.GetCurrentDirectory())
+    End Function
+
     Friend Function AddNode(ByVal nodes As TreeNodeCollection, ByVal path As String, ByVal isFolder As Boolean) As TreeNode
         Dim node As TreeNode = nodes.Add(IO.Path.GetFileName(path))
         If node.Text = "" Then node.Text = path

@@ -32,11 +32,7 @@ Public Class OpenFileDialog
 
     Private Sub OpenFileDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Shows the folders and files of InitialDirectory, or of the root where it doesn't exist.
-        If IO.Directory.Exists(m_folder) Then
-            Fill(tvFiles.Nodes, m_folder, True)
-        Else
-            Fill(tvFiles.Nodes, IO.Path.GetPathRoot(IO.Directory.GetCurrentDirectory()), True)
-        End If
+        Fill(tvFiles.Nodes, If(IO.Directory.Exists(m_folder), m_folder, Root()), True)
     End Sub
 
     Private Sub tvFiles_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles tvFiles.BeforeExpand
