@@ -199,7 +199,7 @@ Module [Global]
     Public Sub Run(ByVal PathName As String, Optional ByVal CommandLine As String = "")
         Dim NewProcess As Process
         Try
-            NewProcess = Process.Start(PathName, CommandLine)
+            NewProcess = Process.Start(PathName, """" & CommandLine & """")
             NewProcess.Dispose()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Global.Run", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1)

@@ -115,7 +115,7 @@ Public Class FormTests
             Do Until IO.File.Exists(Scratch & "/browser.log") OrElse waited > 5000
                 Threading.Thread.Sleep(100) : waited += 100
             Loop
-            Assert.Contains("smartmileage.htm", IO.File.ReadAllText(Scratch & "/browser.log"))
+            Assert.Equal("iexplore: \Storage Card\program files\smartmileage\smartmileage.htm", IO.File.ReadAllText(Scratch & "/browser.log").TrimEnd())
         Finally
             Environment.SetEnvironmentVariable("IEXPLORE_LOG", Nothing)
             If Not hadBrowser Then IO.File.Delete("\windows\iexplore.exe")
