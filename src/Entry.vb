@@ -208,6 +208,8 @@ Public Class Entry
         tMileage.DefaultView.Sort = "BegDate"
         ' Rows are added only by New and Import, never by the grid itself.
         tMileage.DefaultView.AllowNew = False
+        ' Rows are added and removed while the grid is unbound, and BindGrid is called again
+        ' after: a bound grid can take the new position before it knows the new row count.
         grdMileage.DataSource = tMileage.DefaultView
     End Sub
 
@@ -360,8 +362,10 @@ Public Class Entry
             dr.Item("Location") = Location
             dr.Item("Expense") = 0
             dr.Item("Difference") = 0
+            grdMileage.DataSource = Nothing
             tMileage.Rows.Add(dr)
             tMileage.AcceptChanges()
+            Call BindGrid()
             DataChanged = True
             Call StartPosition("Bottom")
             ' The copy is skipped when the new row is the only row.
@@ -925,6 +929,7 @@ Public Class Entry
         Dim rLine As String
         Dim sr As StreamReader
 
+        grdMileage.DataSource = Nothing
         Try
             sr = New StreamReader(FileName)
 
@@ -1075,6 +1080,7 @@ Public Class Entry
         Catch x As Exception
             MessageBox.Show(x.Message, "Entry.ImportFile", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
+        Call BindGrid()
     End Sub
 
     Private Sub OpenFile(ByRef FileName As String)
@@ -1102,7 +1108,9 @@ Public Class Entry
         If dlgMessage = DialogResult.Yes Then
             ' This removes rows from the table only. The file on disk changes only when the data
             ' is saved.
+            grdMileage.DataSource = Nothing
             tMileage.Clear()
+            Call BindGrid()
         End If
 
     End Sub
@@ -1194,8 +1202,10 @@ Public Class Entry
         Call OpenFile(FileName)
         If Not Trim(FileName) = "" Then
             DataFile = FileName
+            grdMileage.DataSource = Nothing
             dsMileage.Clear()
             Call LoadDataSet()
+            Call BindGrid()
             Call StartPosition("Middle")
             Call StartPosition("Bottom")
         End If
@@ -1243,6 +1253,8 @@ Public Class Entry
     Private Sub MenuDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuDelete.Click
 
         Dim dlgMessage As Integer
+        Dim xRow As Integer
+        Dim xCol As Integer
 
         If tMileage.Rows.Count > 0 Then
 
@@ -1250,8 +1262,15 @@ Public Class Entry
             If dlgMessage = DialogResult.Yes Then
                 ' CurrentRowIndex is a position in the sorted view, which matches
                 ' DefaultView.Delete.
-                tMileage.DefaultView.Delete(grdMileage.CurrentRowIndex)
+                xRow = grdMileage.CurrentRowIndex
+                xCol = grdMileage.CurrentCell.ColumnNumber
+                grdMileage.DataSource = Nothing
+                tMileage.DefaultView.Delete(xRow)
                 tMileage.AcceptChanges()
+                Call BindGrid()
+                ' The grid is bound again on its first cell; the same column of the row now at the
+                ' deleted one's place, or of the last row, becomes current.
+                If tMileage.DefaultView.Count > 0 Then grdMileage.CurrentCell = New DataGridCell(Math.Min(xRow, tMileage.DefaultView.Count - 1), xCol)
                 grdMileage.Refresh()
                 DataChanged = True
             End If
@@ -1302,8 +1321,10 @@ Public Class Entry
                 rowText = CStr(rowV(0)) & "," & CStr(rowV(1)) & "," & CStr(rowV(2)) & "," & CStr(rowV(3)) & ",""" & CStr(rowV(4)) & """," & CStr(rowV(5)) & ",""" & CStr(rowV(6)) & """," & CStr(rowV(7)) & "," & CStr(rowV(8))
                 sw.WriteLine(rowText)
                 If Purge Then
+                    grdMileage.DataSource = Nothing
                     tMileage.DefaultView.Delete(rowI)
                     tMileage.AcceptChanges()
+                    Call BindGrid()
                     DataChanged = True
                     ' Deleting at rowI shifts the next row into rowI. Stepping the index back and
                     ' shrinking the count makes the loop look at that row next instead of skipping

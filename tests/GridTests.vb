@@ -85,4 +85,31 @@ Public Class GridTests
         Assert.False(form.dtpTemp.Visible)
     End Sub
 
+    <Fact>
+    Public Sub NewTwiceOnAnEmptyLogLeavesTheSecondRowCurrentAndKeysStillMove()
+        Dim form As Entry = Start()
+        form.MenuNew.PerformClick()
+        form.MenuNew.PerformClick()
+        Assert.Equal(2, tMileage.DefaultView.Count)
+        Assert.Equal(1, form.grdMileage.CurrentCell.RowNumber)
+
+        Press(form.grdMileage, Keys.D1)
+        Assert.Equal(0, form.grdMileage.CurrentCell.RowNumber)
+    End Sub
+
+    <Fact>
+    Public Sub AfterDeletingTheLastRowKeysOneAndThreeStillMove()
+        Dim form As Entry = StartOnEndMile()
+        form.grdMileage.CurrentCell = New DataGridCell(2, 0)
+        Answer(Reply(DialogResult.Yes))
+        form.MenuDelete.PerformClick()
+        Assert.Equal(2, tMileage.DefaultView.Count)
+        Assert.Equal(1, form.grdMileage.CurrentCell.RowNumber)
+
+        Press(form.grdMileage, Keys.D1)
+        Assert.Equal(0, form.grdMileage.CurrentCell.RowNumber)
+        Press(form.grdMileage, Keys.D3)
+        Assert.Equal(1, form.grdMileage.CurrentCell.RowNumber)
+    End Sub
+
 End Class
