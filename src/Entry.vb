@@ -21,6 +21,8 @@ Public Class Entry
     End Sub
 
     Private ofd As OpenNETCF_Internal.Windows.Forms.OpenFileDialog
+    ' True while DataFile holds a log that could not be read: it is then not saved over unasked.
+    Private LoadFailed As Boolean
 
     Private Sub Entry_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -116,8 +118,9 @@ Public Class Entry
         Call FormatGrid()
         Call OpenOutlook()
         Call StartPosition("Bottom")
-        ' YearEnd defaults to the four-digit current year followed by "12".
-        If CStr(YearEnd) = "" Then
+        ' YearEnd defaults to the four-digit current year followed by "12", also in place of a saved
+        ' value that is not YYYYMM.
+        If Not (CStr(YearEnd) Like "####0[1-9]" Or CStr(YearEnd) Like "####1[0-2]") Then
             YearEnd = CStr(Today.Year) & "12"
         End If
     End Sub
@@ -292,7 +295,9 @@ Public Class Entry
                 ' ReadXml adds to whatever is already in the table. MenuOpen clears the DataSet
                 ' first so an open replaces the data.
                 dsMileage.ReadXml(DataFile)
+                LoadFailed = False
             Catch ex As Exception
+                LoadFailed = True
                 MessageBox.Show(ex.Message, "Entry.LoadDataSet", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End Try
         End If
@@ -368,13 +373,19 @@ Public Class Entry
             Call BindGrid()
             DataChanged = True
             Call StartPosition("Bottom")
+            ' Rows dated after today sort below the new row, so the new row itself is made current.
+            rowX = tMileage.DefaultView.Count - 1
+            Do While Not tMileage.DefaultView(rowX).Row Is dr
+                rowX = rowX - 1
+            Loop
+            grdMileage.CurrentCell = New DataGridCell(rowX, 0)
             ' The copy is skipped when the new row is the only row.
             If grdMileage.CurrentCell.RowNumber > 0 Then
                 rowX = grdMileage.CurrentCell.RowNumber
                 rowV = tMileage.DefaultView(rowX)
                 ' The new row copies the row above: its previous ending mileage becomes the
                 ' beginning mileage, and its category is reused. The row above in BegDate order is
-                ' the previous trip only when no row is dated after today.
+                ' the last trip dated today or earlier.
                 rowV(2) = grdMileage.Item(rowX - 1, 3)
                 rowV(5) = grdMileage.Item(rowX - 1, 5)
                 rowV(8) = grdMileage.Item(rowX, 3) - grdMileage.Item(rowX, 2)
@@ -637,9 +648,9 @@ Public Class Entry
 
     Private Sub Entry_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        ' With SaveOnExit on, data is saved here without asking. That is why MenuExit asks only
-        ' when SaveOnExit is off.
-        If SaveOnExit Then
+        ' With SaveOnExit on, data is saved here without asking, unless the log file could not be
+        ' read. That is why MenuExit asks only when SaveOnExit is off or the load failed.
+        If SaveOnExit And Not LoadFailed Then
             SaveData()
         End If
 
@@ -679,6 +690,7 @@ Public Class Entry
                 dsMileage.WriteXml(DataFile)
                 ' DataChanged is cleared only after a successful write.
                 DataChanged = False
+                LoadFailed = False
             Catch ex As Exception
                 Dim dlgMessage As Integer
                 dlgMessage = MessageBox.Show(ex.Message & ". Card may be locked. Some phones may require a soft reset after unlocking the card. Try again?", "Entry.SaveData", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -698,7 +710,7 @@ Public Class Entry
         '    to save it.
         '------------------------------------------------------------------
         '
-        If DataChanged And Not SaveOnExit Then
+        If DataChanged And (LoadFailed Or Not SaveOnExit) Then
             dlgMessage = MessageBox.Show("Data has changed. Do you want to save it?", "Entry.Exit", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             If dlgMessage = DialogResult.Yes Then
                 Call SaveData()
@@ -1078,6 +1090,7 @@ Public Class Entry
             sr.Close()
 
         Catch x As Exception
+            If sr IsNot Nothing Then sr.Close()
             MessageBox.Show(x.Message, "Entry.ImportFile", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
         End Try
         Call BindGrid()
@@ -1179,8 +1192,10 @@ Public Class Entry
         End If
         If IsPass Then
             rowV = tMileage.DefaultView(xRow)
-            ' Pasted text is converted to the column's type when assigned.
+            ' Pasted text is converted to the column's type when assigned. A pasted reading
+            ' recomputes Difference, as a typed one does.
             rowV(xCol) = txtTemp.Text
+            If xCol = 2 Or xCol = 3 Then rowV(8) = rowV(3) - rowV(2)
             tMileage.AcceptChanges()
             DataChanged = True
         End If
@@ -1205,6 +1220,7 @@ Public Class Entry
             grdMileage.DataSource = Nothing
             dsMileage.Clear()
             Call LoadDataSet()
+            Call UpdateNewFields()
             Call BindGrid()
             Call StartPosition("Middle")
             Call StartPosition("Bottom")
@@ -1318,7 +1334,7 @@ Public Class Entry
                 ' Fields are written in the order ImportFile reads them. Reason and Location are
                 ' wrapped in quotes so commas inside them survive import. ImportFile drops every
                 ' quote character from those fields.
-                rowText = CStr(rowV(0)) & "," & CStr(rowV(1)) & "," & CStr(rowV(2)) & "," & CStr(rowV(3)) & ",""" & CStr(rowV(4)) & """," & CStr(rowV(5)) & ",""" & CStr(rowV(6)) & """," & CStr(rowV(7)) & "," & CStr(rowV(8))
+                rowText = CStr(rowV(0)) & "," & CStr(rowV(1)) & "," & CStr(rowV(2)) & "," & CStr(rowV(3)) & ",""" & rowV(4).ToString & """," & rowV(5).ToString & ",""" & rowV(6).ToString & """," & CStr(rowV(7)) & "," & CStr(rowV(8))
                 sw.WriteLine(rowText)
                 If Purge Then
                     grdMileage.DataSource = Nothing

@@ -34,7 +34,8 @@ Partial Public Class ExportAs
     End Sub
 
     Private Sub MenuExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuExport.Click
-        ' On refusal the form stays open and no export fields are changed.
+        ' On refusal the form stays open and no export fields are changed; a blank name does the same.
+        If Trim(txtFile.Text) = "" Then Exit Sub
         If InStr(txtFile.Text, "?") <> 0 Then
             MessageBox.Show("Question marks are not allowed in a file name. Please enter name again.", "ExportAs.Save", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1)
         Else

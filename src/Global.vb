@@ -211,21 +211,23 @@ Module [Global]
         Dim TextLine As String
 
         FileWriter = New StreamWriter(OptionFile)
-
-        TextLine = "NextAppt = " & UseNextAppt.ToString
-        FileWriter.WriteLine(TextLine)
-        TextLine = "SaveOnExit = " & SaveOnExit.ToString
-        FileWriter.WriteLine(TextLine)
-        TextLine = "CalendarOption = " & CalendarOption.ToString
-        FileWriter.WriteLine(TextLine)
-        TextLine = "CurrentFile = " & DataFile
-        FileWriter.WriteLine(TextLine)
-        TextLine = "DefaultPath = " & DataPath
-        FileWriter.WriteLine(TextLine)
-        TextLine = "YearEnd = " & YearEnd
-        FileWriter.WriteLine(TextLine)
-
-        FileWriter.Close()
+        ' The file is closed even when a write fails, so a retry can open it again.
+        Try
+            TextLine = "NextAppt = " & UseNextAppt.ToString
+            FileWriter.WriteLine(TextLine)
+            TextLine = "SaveOnExit = " & SaveOnExit.ToString
+            FileWriter.WriteLine(TextLine)
+            TextLine = "CalendarOption = " & CalendarOption.ToString
+            FileWriter.WriteLine(TextLine)
+            TextLine = "CurrentFile = " & DataFile
+            FileWriter.WriteLine(TextLine)
+            TextLine = "DefaultPath = " & DataPath
+            FileWriter.WriteLine(TextLine)
+            TextLine = "YearEnd = " & YearEnd
+            FileWriter.WriteLine(TextLine)
+        Finally
+            FileWriter.Close()
+        End Try
 
     End Sub
 

@@ -10,7 +10,13 @@ Public Class Options
 
     End Sub
 
+    ' The options as the form found them; Cancel puts them back.
+    Private OldNextAppt, OldSaveOnExit, OldCalendarOption As Boolean
+
     Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        OldNextAppt = UseNextAppt
+        OldSaveOnExit = SaveOnExit
+        OldCalendarOption = CalendarOption
         If UseNextAppt Then
             ckbNextAppt.Checked = True
         Else
@@ -56,6 +62,9 @@ Public Class Options
     End Sub
 
     Private Sub MenuCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCancel.Click
+        UseNextAppt = OldNextAppt
+        SaveOnExit = OldSaveOnExit
+        CalendarOption = OldCalendarOption
         Me.Close()
     End Sub
 End Class

@@ -16,7 +16,8 @@ Public Class SaveAs
     End Sub
 
     Private Sub MenuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSave.Click
-        ' Exiting here keeps the dialog open so the name can be retyped.
+        ' Exiting here keeps the dialog open so the name can be retyped; a blank name does the same.
+        If Trim(txtFile.Text) = "" Then Exit Sub
         If InStr(txtFile.Text, "?") <> 0 Then
             MessageBox.Show("Question marks are not allowed in a file name. Please enter name again.", "SaveAs.Save", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             Exit Sub

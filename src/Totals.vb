@@ -166,12 +166,13 @@ Public Class Totals
         ' set all cat totals to 0 before adding
         ZeroTotals()
 
-        ' The typed year end is written back to YearEnd, so the comparison below and later callers
-        ' use the current text.
-        YearEnd = txtYrEnd.Text
+        ' The typed year end is written back to YearEnd when it is YYYYMM text with a month from 01
+        ' to 12, so the comparison below and later callers use it. Other text, such as a year end
+        ' still being typed when a category is chosen, leaves the last valid year end in use.
+        If txtYrEnd.Text Like "####0[1-9]" Or txtYrEnd.Text Like "####1[0-2]" Then
+            YearEnd = txtYrEnd.Text
+        End If
 
-        ' YearEnd must be YYYYMM text. This method does not check it, and CInt throws on anything
-        ' else. Only RefreshView validates before calling here.
         xYear = Mid(YearEnd, 1, 4)
         xMonth = Mid(YearEnd, 5, 2)
 

@@ -19,6 +19,7 @@ Public Class EditTests
         Assert.Equal({"Entry.Paste: Must be a date. Value: Office"}, Seen)
         Assert.Equal(#11/1/2026#, tMileage.Rows(0)("BegDate"))
         Assert.Equal(12000, tMileage.Rows(0)("EndMileage"))
+        Assert.Equal(0, tMileage.Rows(0)("Difference"))
     End Sub
 
     <Fact>

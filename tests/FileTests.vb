@@ -18,6 +18,19 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub AnUnreadableLogIsNotSavedOverOnExit()
+        WriteOptions("SaveOnExit = True")
+        IO.File.WriteAllText(Documents & "\Mileage.xml", "<dsMileage><Mileage>")
+        Answer(Reply(DialogResult.OK), Reply(DialogResult.No))
+        Dim form As Entry = Start()
+        form.MenuNew.PerformClick()
+        form.MenuExit.PerformClick()
+
+        Assert.Equal("Entry.Exit: Data has changed. Do you want to save it?", Seen(1))
+        Assert.Equal("<dsMileage><Mileage>", IO.File.ReadAllText(Documents & "\Mileage.xml"))
+    End Sub
+
+    <Fact>
     Public Sub ExitAsksBeforeLosingChanges()
         Dim form As Entry = Start()
         form.MenuNew.PerformClick()
@@ -31,8 +44,7 @@ Public Class FileTests
 
     <Fact>
     Public Sub OpenLoadsTheChosenLogInPlaceOfTheCurrentOne()
-        WriteLog("2026-03-01,2026-03-01,500,540,Depot,Business")
-        IO.File.Move(Documents & "\Mileage.xml", Scratch & "/Other.xml")
+        IO.File.WriteAllText(Scratch & "/Other.xml", "<dsMileage><Mileage><BegDate>2026-03-01</BegDate><EndDate>2026-03-01</EndDate><BegMileage>500</BegMileage><EndMileage>540</EndMileage><Reason>Depot</Reason><Difference>40</Difference></Mileage></dsMileage>")
         WriteLog("2026-01-05,2026-01-05,12000,12100,Office,Sales", "2026-01-06,2026-01-06,12100,12110,Office,Sales")
         WriteOptions("DefaultPath = " & Scratch)
         Dim form As Entry = Start()
@@ -46,6 +58,7 @@ Public Class FileTests
         Assert.Equal(Scratch & "/Other.xml", DataFile)
         Assert.Equal(1, tMileage.Rows.Count)
         Assert.Equal("Depot", tMileage.Rows(0)("Reason"))
+        Assert.Equal({"Business", "", "0"}, {CStr(tMileage.Rows(0)("BusCat")), CStr(tMileage.Rows(0)("Location")), CStr(tMileage.Rows(0)("Expense"))})
     End Sub
 
     <Fact>
@@ -95,7 +108,7 @@ Public Class FileTests
     Public Sub ExportWritesTheTripsInTheRangeToANewFolderAndPurgesThem()
         WriteLog("2026-11-01,2026-11-01,100,110,Office,Business",
                  "2026-11-02,2026-11-02,110,130,Client,Business",
-                 "2026-11-03,2026-11-03,130,160,Client,Sales",
+                 "2026-11-03,2026-11-03,130,160,,Sales",
                  "2026-11-04,2026-11-04,160,200,Office,Business")
         Dim form As Entry = Start()
         Dim refusedStaysOpen As Boolean
@@ -127,7 +140,7 @@ Public Class FileTests
         Assert.Equal("Question marks are not allowed in a file name. Please enter name again.", Seen(3).Split(":"c)(1).Trim())
         Assert.True(refusedStaysOpen)
         Assert.Equal({"11/02/2026,11/02/2026,110,130,""Client"",Business,"""",0,20",
-                      "11/03/2026,11/03/2026,130,160,""Client"",Sales,"""",0,30"},
+                      "11/03/2026,11/03/2026,130,160,"""",Sales,"""",0,30"},
                      IO.File.ReadAllLines(Scratch & "/Exports/November.csv"))
         Assert.Equal({"110", "200"}, tMileage.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("EndMileage"))))
     End Sub

@@ -20,12 +20,15 @@ Public Class FormTests
                    totals.MenuCat2.PerformClick()
                    shown.Add(totals.MenuCat2.Text & " " & totals.lblTotalAmt.Text & " " & totals.lblOctAmt.Text)
                    totals.txtYrEnd.Text = "200913"
+                   totals.txtYrEnd.Text = "2009"
+                   totals.MenuCat1.PerformClick()
+                   shown.Add(totals.MenuCat1.Text & " " & totals.lblTotalAmt.Text)
                    totals.MenuDone.PerformClick()
                End Sub,
                Reply(DialogResult.OK))
         form.MenuTotals.PerformClick()
 
-        Assert.Equal({"30 10 20", "Sales 20 0"}, shown)
+        Assert.Equal({"30 10 20", "Sales 20 0", "Business 10"}, shown)
         Assert.Equal("Totals.Refresh: Invalid year end.", Seen(1))
         Assert.Contains("YearEnd = 200909", IO.File.ReadAllLines(Documents & "\SM_Options.txt"))
     End Sub
@@ -33,6 +36,12 @@ Public Class FormTests
     <Fact>
     Public Sub OptionsDoneWritesTheFileThatTheNextStartReads()
         Dim form As Entry = Start()
+        Answer(Sub(dialog)
+                   CType(dialog, Options).ckbNextAppt.CheckState = CheckState.Unchecked
+                   CType(dialog, Options).MenuCancel.PerformClick()
+               End Sub)
+        form.MenuOptions.PerformClick()
+        Assert.True(UseNextAppt)
         Answer(Sub(dialog)
                    CType(dialog, Options).ckbCalendar.CheckState = CheckState.Checked
                    CType(dialog, Options).MenuDone.PerformClick()
@@ -42,11 +51,12 @@ Public Class FormTests
 
         Dim lines() As String = IO.File.ReadAllLines(Documents & "\SM_Options.txt")
         Assert.Contains("CalendarOption = True", lines)
-        IO.File.WriteAllLines(Documents & "\SM_Options.txt", lines.Select(Function(l) l.Replace("NextAppt = True", "NextAppt = true")))
+        IO.File.WriteAllLines(Documents & "\SM_Options.txt", lines.Select(Function(l) l.Replace("NextAppt = True", "NextAppt = true").Replace("YearEnd = ", "YearEnd = x")))
         CalendarOption = False
         Start()
         Assert.True(CalendarOption)
         Assert.False(UseNextAppt)
+        Assert.Equal(Today.Year & "12", YearEnd)
     End Sub
 
     <Fact>

@@ -62,14 +62,15 @@ Public MustInherit Class ProgramTest
         Return form
     End Function
 
-    ' Writes a log of rows "BegDate,EndDate (yyyy-MM-dd),BegMile,EndMile,Reason,BusCat" where the program keeps it.
+    ' Writes a log of rows "BegDate,EndDate (yyyy-MM-dd),BegMile,EndMile,Reason,BusCat" where the program keeps it;
+    ' an empty Reason is left out.
     Protected Sub WriteLog(ByVal ParamArray rows() As String)
         Dim xml As String = "<dsMileage>"
         For Each row As String In rows
             Dim f() As String = row.Split(","c)
             xml &= String.Format("<Mileage><BegDate>{0}</BegDate><EndDate>{1}</EndDate><BegMileage>{2}</BegMileage><EndMileage>{3}</EndMileage>" &
-                "<Reason>{4}</Reason><BusCat>{5}</BusCat><Location /><Expense>0</Expense><Difference>{6}</Difference></Mileage>",
-                f(0), f(1), f(2), f(3), f(4), f(5), CInt(f(3)) - CInt(f(2)))
+                "{4}<BusCat>{5}</BusCat><Location /><Expense>0</Expense><Difference>{6}</Difference></Mileage>",
+                f(0), f(1), f(2), f(3), If(f(4) = "", "", "<Reason>" & f(4) & "</Reason>"), f(5), CInt(f(3)) - CInt(f(2)))
         Next
         Directory.CreateDirectory(Documents)
         IO.File.WriteAllText(Documents & "\Mileage.xml", xml & "</dsMileage>")

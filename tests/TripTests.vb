@@ -19,10 +19,12 @@ Public Class TripTests
     Public Sub NewTripFollowsThePreviousOneAndTakesTheNextAppointment()
         WriteCalendar("Later visit|Far St|" & Now.AddDays(3).ToString("o") & "|false",
                       "Client visit|Main St|" & Now.AddHours(2).ToString("o") & "|false")
-        WriteLog("2026-01-05,2026-01-05,12000,12100,Office,Sales")
+        WriteLog("2026-01-05,2026-01-05,12000,12100,Office,Sales", "2999-12-31,2999-12-31,7,9,Imported,Other")
         Dim form As Entry = Start()
 
         form.MenuNew.PerformClick()
+        Assert.Equal(1, form.grdMileage.CurrentCell.RowNumber)
+        Assert.Equal({"7", "Other"}, {CStr(tMileage.DefaultView(2)("BegMileage")), CStr(tMileage.DefaultView(2)("BusCat"))})
 
         Dim row As DataRowView = tMileage.DefaultView(1)
         Assert.Equal(Today, row("BegDate"))
