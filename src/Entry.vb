@@ -120,7 +120,7 @@ Public Class Entry
         Call StartPosition("Bottom")
         ' YearEnd defaults to the four-digit current year followed by "12", also in place of a saved
         ' value that is not YYYYMM.
-        If Not (CStr(YearEnd) Like "####0[1-9]" Or CStr(YearEnd) Like "####1[0-2]") Then
+        If Not IsYearEnd(CStr(YearEnd)) Then
             YearEnd = CStr(Today.Year) & "12"
         End If
     End Sub

@@ -206,6 +206,11 @@ Module [Global]
         End Try
     End Sub
 
+    ' A year end is YYYYMM text with a month from 01 to 12.
+    Public Function IsYearEnd(ByVal Text As String) As Boolean
+        IsYearEnd = Text Like "####0[1-9]" Or Text Like "####1[0-2]"
+    End Function
+
     Public Sub SaveOptions()
         Dim FileWriter As StreamWriter
         Dim TextLine As String

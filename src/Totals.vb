@@ -169,7 +169,7 @@ Public Class Totals
         ' The typed year end is written back to YearEnd when it is YYYYMM text with a month from 01
         ' to 12, so the comparison below and later callers use it. Other text, such as a year end
         ' still being typed when a category is chosen, leaves the last valid year end in use.
-        If txtYrEnd.Text Like "####0[1-9]" Or txtYrEnd.Text Like "####1[0-2]" Then
+        If IsYearEnd(txtYrEnd.Text) Then
             YearEnd = txtYrEnd.Text
         End If
 
