@@ -40,18 +40,21 @@ Public MustInherit Class ProgramTest
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        timers.ForEach(Sub(timer) timer.Dispose())
-        For Each form As Form In Application.OpenForms.Cast(Of Form).Concat(dialogs).ToList()
-            form.Dispose()
-        Next
-        If Directory.Exists(Documents) Then Directory.Delete(Documents, True)
-        If hadDocuments Then Directory.Move(Documents & ".saved", Documents)
-        If Not hadCard Then Directory.Delete("\Storage Card", True)
-        For Each v As Object() In Enumerable.Reverse(values)
-            Dim k As RegistryKey = Registry.CurrentUser.CreateSubKey(CStr(v(0)))
-            If v(2) Is Nothing Then k.DeleteValue(CStr(v(1)), False) Else k.SetValue(CStr(v(1)), v(2))
-        Next
-        Directory.Delete(Scratch, True)
+        Try
+            timers.ForEach(Sub(timer) timer.Dispose())
+            For Each form As Form In Application.OpenForms.Cast(Of Form).Concat(dialogs).ToList()
+                form.Dispose()
+            Next
+        Finally
+            If Directory.Exists(Documents) Then Directory.Delete(Documents, True)
+            If hadDocuments Then Directory.Move(Documents & ".saved", Documents)
+            If Not hadCard And Directory.Exists("\Storage Card") Then Directory.Delete("\Storage Card", True)
+            For Each v As Object() In Enumerable.Reverse(values)
+                Dim k As RegistryKey = Registry.CurrentUser.CreateSubKey(CStr(v(0)))
+                If v(2) Is Nothing Then k.DeleteValue(CStr(v(1)), False) Else k.SetValue(CStr(v(1)), v(2))
+            Next
+            Directory.Delete(Scratch, True)
+        End Try
     End Sub
 
     ' Starts the main form as Entry.Main does, and lets it load and show.
