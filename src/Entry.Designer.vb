@@ -28,7 +28,7 @@ Partial Class Entry
     Friend WithEvents MenuOpen As System.Windows.Forms.MenuItem
     Friend WithEvents Difference As System.Windows.Forms.DataGridTextBoxColumn
     Friend WithEvents MenuDelete As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuIExport As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuExport As System.Windows.Forms.MenuItem
     Friend WithEvents MenuAbout As System.Windows.Forms.MenuItem
     Friend WithEvents MenuReg As System.Windows.Forms.MenuItem
     Friend WithEvents MenuHelp As System.Windows.Forms.MenuItem
@@ -53,7 +53,7 @@ Partial Class Entry
         Me.MenuOpen = New System.Windows.Forms.MenuItem
         Me.MenuSaveAs = New System.Windows.Forms.MenuItem
         Me.MenuImport = New System.Windows.Forms.MenuItem
-        Me.MenuIExport = New System.Windows.Forms.MenuItem
+        Me.MenuExport = New System.Windows.Forms.MenuItem
         Me.MenuClear = New System.Windows.Forms.MenuItem
         Me.MenuEdit = New System.Windows.Forms.MenuItem
         Me.MenuCopy = New System.Windows.Forms.MenuItem
@@ -110,7 +110,7 @@ Partial Class Entry
         Me.MenuFile.MenuItems.Add(Me.MenuOpen)
         Me.MenuFile.MenuItems.Add(Me.MenuSaveAs)
         Me.MenuFile.MenuItems.Add(Me.MenuImport)
-        Me.MenuFile.MenuItems.Add(Me.MenuIExport)
+        Me.MenuFile.MenuItems.Add(Me.MenuExport)
         Me.MenuFile.MenuItems.Add(Me.MenuClear)
         Me.MenuFile.Text = "File"
         '
@@ -130,9 +130,9 @@ Partial Class Entry
         '
         Me.MenuImport.Text = "Import Data"
         '
-        'MenuIExport
+        'MenuExport
         '
-        Me.MenuIExport.Text = "Export Data"
+        Me.MenuExport.Text = "Export Data"
         '
         'MenuClear
         '

@@ -1296,7 +1296,7 @@ Public Class Entry
 
     End Sub
 
-    Private Sub MenuIExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuIExport.Click
+    Private Sub MenuExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExport.Click
 
         Dim eExport As New ExportAs
         eExport.ShowDialog()

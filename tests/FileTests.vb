@@ -135,7 +135,7 @@ Public Class FileTests
                    dialog.DialogResult = DialogResult.OK
                End Sub,
                Reply(DialogResult.OK))
-        form.MenuIExport.PerformClick()
+        form.MenuExport.PerformClick()
 
         Assert.Equal("Question marks are not allowed in a file name. Please enter name again.", Seen(3).Split(":"c)(1).Trim())
         Assert.True(refusedStaysOpen)
