@@ -655,21 +655,20 @@ Public Class Entry
         End If
 
         If Not OptionFile Is Nothing Then
-            Dim fileClosed As Boolean
-            Dim OptionsFileClosed As Boolean
+            Dim TryAgain As Boolean
             ' The loop repeats only when the user answers Yes to retry.
             Do
-                fileClosed = CBool(False)
+                TryAgain = False
                 Try
                     SaveOptions()
                 Catch ex As Exception
                     Dim dlgMessage As Integer
                     dlgMessage = MessageBox.Show(ex.Message & ". Card may be locked. Some phones may require a soft reset after unlocking the card. Try again?", "Entry.SaveOptions", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                     If dlgMessage = DialogResult.Yes Then
-                        fileClosed = CBool(True)
+                        TryAgain = True
                     End If
                 End Try
-            Loop While fileClosed
+            Loop While TryAgain
             grdMileage.DataSource = Nothing
             grdMileage.Dispose()
         End If
@@ -681,9 +680,9 @@ Public Class Entry
     End Sub
 
     Private Sub SaveData()
-        Dim fileClosed As Boolean
+        Dim TryAgain As Boolean
         Do
-            fileClosed = CBool(False)
+            TryAgain = False
             Try
                 ' AcceptChanges before WriteXml means no pending row states are written.
                 dsMileage.AcceptChanges()
@@ -695,10 +694,10 @@ Public Class Entry
                 Dim dlgMessage As Integer
                 dlgMessage = MessageBox.Show(ex.Message & ". Card may be locked. Some phones may require a soft reset after unlocking the card. Try again?", "Entry.SaveData", MessageBoxButtons.YesNo, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 If dlgMessage = DialogResult.Yes Then
-                    fileClosed = CBool(True)
+                    TryAgain = True
                 End If
             End Try
-        Loop While fileClosed
+        Loop While TryAgain
 
     End Sub
 
