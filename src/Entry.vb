@@ -29,7 +29,6 @@ Public Class Entry
         Dim blnClose As Boolean
         Dim DateEnd As Date
         Dim OriginalDate As Date
-        Dim Result As Integer
         Dim SigmaCard As Boolean
 
         '------------------------------------------------------------------
@@ -120,7 +119,7 @@ Public Class Entry
         Call StartPosition("Bottom")
         ' YearEnd defaults to the four-digit current year followed by "12", also in place of a saved
         ' value that is not YYYYMM.
-        If Not IsYearEnd(CStr(YearEnd)) Then
+        If Not IsYearEnd(YearEnd) Then
             YearEnd = CStr(Today.Year) & "12"
         End If
     End Sub
@@ -167,7 +166,7 @@ Public Class Entry
         Dim xMax As Integer
 
         ' With no rows, no position is set.
-        xMax = CInt(tMileage.DefaultView.Count) - 1
+        xMax = tMileage.DefaultView.Count - 1
         If xMax >= 0 Then
             If Position = "Top" Then
                 grdMileage.CurrentCell = New DataGridCell(0, 0)
@@ -398,7 +397,6 @@ Public Class Entry
 
     Private Sub GetCalendar(ByRef cmbCalendar As ComboBox)
         Dim xBeg As String
-        Dim DateEnd As Date
         Dim I As Integer
         Dim outApptCol As AppointmentCollection
         Dim strAppts As String
@@ -409,8 +407,7 @@ Public Class Entry
         outApptCol = Nothing
         Cursor.Current = Cursors.WaitCursor
         Try
-            DateEnd = Date.Now
-            Value = DateEnd.AddDays(-1)
+            Value = Date.Now.AddDays(-1)
             xBeg = Value.ToString("d") & " " & Value.ToString("t")
             ValueEnd = Value.AddDays(8).ToString("d")
             strEnd = ValueEnd & " " & Value.AddDays(8).ToString("t")
@@ -898,12 +895,10 @@ Public Class Entry
         '-----------------------------------------------------------------------
         Dim dlgMessage As Integer
         Dim FileName As String
-        Dim tFile As String
 
         FileName = ""
         Call OpenFile(FileName)
-        tFile = Trim(FileName)
-        If Not tFile = "" Then
+        If Not Trim(FileName) = "" Then
             If System.IO.File.Exists(FileName) Then
                 dlgMessage = MessageBox.Show("Import " & FileName & " now?", "Entry.Import", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                 If dlgMessage = DialogResult.Yes Then
