@@ -29,7 +29,7 @@ Public Class Entry
         Dim blnClose As Boolean
         Dim DateEnd As Date
         Dim OriginalDate As Date
-        Dim SigmaCard As Boolean
+        Dim InstalledOffCard As Boolean
 
         '------------------------------------------------------------------
         '    Declare where you want the data stored and where you want
@@ -37,19 +37,19 @@ Public Class Entry
         '    for it on an SD card, then looks in the root directory of the
         '    phone.
         '------------------------------------------------------------------
-        SigmaCard = False
+        InstalledOffCard = False
         ' The program's install location decides where data lives. An install under \Storage uses
         ' \Storage, an install under \Program Files uses the root, and otherwise the storage card
         ' is used.
         If System.IO.File.Exists("\Storage\Program Files\SmartMileage\SmartMileage.exe") Then
             StoragePath = "\Storage"
-            SigmaCard = True
+            InstalledOffCard = True
         ElseIf System.IO.File.Exists("\Program Files\SmartMileage\SmartMileage.exe") Then
             StoragePath = ""
-            SigmaCard = True
+            InstalledOffCard = True
         End If
 
-        If SigmaCard = False Then
+        If InstalledOffCard = False Then
             StoragePath = "\Storage Card"
             If Not System.IO.Directory.Exists("\Storage Card\My Documents") Then
                 System.IO.Directory.CreateDirectory("\Storage Card\My Documents")
