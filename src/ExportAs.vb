@@ -14,9 +14,9 @@ Partial Public Class ExportAs
         ExportBeg = dtpBegDate.Value
         ExportEnd = dtpBegDate.Value
         Forward = True
-        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtFile, CType(2, Microsoft.WindowsCE.Forms.InputMode))
-        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtFolder, CType(2, Microsoft.WindowsCE.Forms.InputMode))
-        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtTemp, CType(4, Microsoft.WindowsCE.Forms.InputMode))
+        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtFile, Microsoft.WindowsCE.Forms.InputMode.AlphaABC)
+        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtFolder, Microsoft.WindowsCE.Forms.InputMode.AlphaABC)
+        Microsoft.WindowsCE.Forms.InputModeEditor.SetInputMode(txtTemp, Microsoft.WindowsCE.Forms.InputMode.Numeric)
     End Sub
 
     Private Sub ckbPurge_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckbPurge.CheckStateChanged
