@@ -8,8 +8,6 @@ Public Class About
         'get assembly version
         Dim major As Integer = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Major
         Dim minor As Integer = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Minor
-        Dim build As Integer = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Build
-        Dim revision As Integer = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Revision
 
         ' Minor is padded to two digits, so version 1.5 shows as "1.05" and 1.0 as "1.00".
         Dim versionString As String = major.ToString() + "." + minor.ToString("00")
